@@ -57,7 +57,7 @@ Public Class UCSelect
                 blnUpDown = False
             ElseIf intReadFlag = 2 Then
                 blnButtonHide = False
-                blnUpDown = False
+                blnUpDown = True
             Else
                 blnButtonHide = True
                 blnUpDown = True
