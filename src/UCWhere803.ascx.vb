@@ -27,6 +27,7 @@ Partial Public Class UCWhere803
                     tempStr &= " And acmMarkDate >='" & tempDateStr & "'"
                 End If
             End If
+            tempDateStr = ""
             If TBEDate.Text <> "" Then
                 tempDateStr = ToolsFun.WebDateFun.StrToDate(TBEDate.Text, 0) & ""
             End If
