@@ -32,6 +32,20 @@ Public Class BrowserTests
         Return strChosen
     End Function
 
+    ''' <summary>Clicks the submit button and waits for the page it posts back to.</summary>
+    Private Function Submit() As WebForm
+        Dim objButton As IWebElement = objDriver.FindElement(By.Id("BtnSubmit"))
+        objButton.Click()
+        For intLoop As Integer = 1 To 300
+            Try
+                If objButton.Enabled Then Threading.Thread.Sleep(100)
+            Catch ex As WebDriverException
+                Exit For
+            End Try
+        Next
+        Return New WebForm With {.Html = objDriver.PageSource}
+    End Function
+
     <Fact>
     Public Sub ButtonsMoveAndReorderAndTheServerKeepsTheOrder()
         objDriver.Navigate().GoToUrl(WebForm.PageUrl)
@@ -41,13 +55,11 @@ Public Class BrowserTests
         Assert.Equal("acmMarkDate,acvAccKind,acmMemo,acmWordNum", Click("BtnMoveUp", "LBSelect", "acvAccKind"))
         Assert.Equal("acvAccKind,acmMemo,acmWordNum,acmMarkDate", Click("BtnMoveBtn", "LBSelect", "acmMarkDate"))
         Assert.Equal("acvAccKind,acmWordNum,acmMarkDate", Click("BtnMoveRight", "LBSelect", "acmMemo"))
-        objDriver.FindElement(By.Id("BtnSubmit")).Click()
-        Dim objForm As New WebForm With {.Html = objDriver.PageSource}
+        Dim objForm As WebForm = Submit()
         Assert.Equal({"acvAccKind", "acmWordNum", "acmMarkDate"}, objForm.Values("UCSelect1_LBSelect"))
         Assert.Equal({"acvAccKind", "acmWordNum", "acmMarkDate"}, objForm.Rows())
         Assert.Equal("acvAccKind,acmWordNum,acmMarkDate,acmMemo,acvPlanCode,acvOutlayCode", Click("BtnMoveAllLeft", "LBSelect"))
         Assert.Equal("", Click("BtnMoveAllRight", "LBSelect"))
-        objDriver.FindElement(By.Id("BtnSubmit")).Click()
-        Assert.Equal(6, New WebForm With {.Html = objDriver.PageSource}.Values("UCSelect1_LBUnSelect").Length)
+        Assert.Equal(6, Submit().Values("UCSelect1_LBUnSelect").Length)
     End Sub
 End Class
