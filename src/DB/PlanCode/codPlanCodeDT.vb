@@ -12,10 +12,10 @@ Namespace Global.DB.PlanCode.DAT
         Public Shared Function GetDepPlanDT(ByVal intYear As Integer, ByVal strDepCode As String, ByVal objArg3 As Object, ByVal strStopDate As String, ByVal intArg5 As Integer, ByVal strSplit As String, ByVal blnArg7 As Boolean, ByVal intArg8 As Integer, ByVal objArg9 As Object, ByVal objArg10 As Object, ByVal objArg11 As Object, ByVal blnArg12 As Boolean, ByVal blnArg13 As Boolean, ByVal blnArg14 As Boolean, ByVal strTable As String, ByVal strArg16 As String, ByVal strArg17 As String) As DataTable
             Dim strSql As String = "SELECT CONCAT(A.codCodeVer, @p0, A.plnPlanCode) AS Code, A.plnPlanName AS Name FROM " & strTable & " A" &
                 " WHERE A.codCodeVer = @p1 AND (A.plnStopDate IS NULL OR A.plnStopDate >= @p2)"
-            If strDepCode & "" = "" Then
-                Return DBHelper.GetDT(strSql & " ORDER BY Code", strSplit, intYear, CDate(strStopDate))
+            If strDepCode & "" <> "" Then
+                strSql = strSql & " AND A.plnDepCode = @p3"
             End If
-            Return DBHelper.GetDT(strSql & " AND A.plnDepCode = @p3 ORDER BY Code", strSplit, intYear, CDate(strStopDate), strDepCode)
+            Return DBHelper.GetDT(strSql & " ORDER BY Code", strSplit, intYear, CDate(strStopDate), strDepCode & "")
         End Function
     End Class
 End Namespace
