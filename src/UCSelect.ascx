@@ -10,8 +10,8 @@
     <tr>
         <td>
             <input type="button" id="BtnMoveTop" runat="server" value="移至最上" /><br />
-            <input type="button" id="BtnMoveDwn" runat="server" value="上移一項" /><br />
-            <input type="button" id="BtnMoveUp" runat="server" value="下移一項" /><br />
+            <input type="button" id="BtnMoveUp" runat="server" value="上移一項" /><br />
+            <input type="button" id="BtnMoveDwn" runat="server" value="下移一項" /><br />
             <input type="button" id="BtnMoveBtn" runat="server" value="移至最下" />
         </td>
         <td>已選欄位<br />

@@ -28,15 +28,6 @@ Partial Public Class UCSelect
     Protected WithEvents BtnMoveTop As Global.System.Web.UI.HtmlControls.HtmlInputButton
 
     '''<summary>
-    '''BtnMoveDwn 控件。
-    '''</summary>
-    '''<remarks>
-    '''自动生成的字段。
-    '''若要进行修改，请将字段声明从设计器文件移到代码隐藏文件。
-    '''</remarks>
-    Protected WithEvents BtnMoveDwn As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
     '''BtnMoveUp 控件。
     '''</summary>
     '''<remarks>
@@ -44,6 +35,15 @@ Partial Public Class UCSelect
     '''若要进行修改，请将字段声明从设计器文件移到代码隐藏文件。
     '''</remarks>
     Protected WithEvents BtnMoveUp As Global.System.Web.UI.HtmlControls.HtmlInputButton
+
+    '''<summary>
+    '''BtnMoveDwn 控件。
+    '''</summary>
+    '''<remarks>
+    '''自动生成的字段。
+    '''若要进行修改，请将字段声明从设计器文件移到代码隐藏文件。
+    '''</remarks>
+    Protected WithEvents BtnMoveDwn As Global.System.Web.UI.HtmlControls.HtmlInputButton
 
     '''<summary>
     '''BtnMoveBtn 控件。

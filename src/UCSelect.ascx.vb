@@ -69,8 +69,8 @@ Public Class UCSelect
             Me.BtnMoveAllRight.Disabled = blnButtonHide
 
             Me.BtnMoveTop.Disabled = blnUpDown
-            Me.BtnMoveDwn.Disabled = blnUpDown
             Me.BtnMoveUp.Disabled = blnUpDown
+            Me.BtnMoveDwn.Disabled = blnUpDown
             Me.BtnMoveBtn.Disabled = blnUpDown
 
         End Set
@@ -117,8 +117,8 @@ Public Class UCSelect
         ' keeping its order in step with the chosen list.
         If Not IsPostBack Then
             Me.BtnMoveTop.Attributes.Add("onclick", "if(putUpEnd(document.all." & Me.LBSelect.ClientID & ")>0) document.all." & TBSelectFiled.ClientID & ".value=getSeleOptVal(document.all." & Me.LBSelect.ClientID & ",true);")
-            Me.BtnMoveDwn.Attributes.Add("onclick", "if(putUp(document.all." & Me.LBSelect.ClientID & ")>0) document.all." & TBSelectFiled.ClientID & ".value=getSeleOptVal(document.all." & Me.LBSelect.ClientID & ",true);")
-            Me.BtnMoveUp.Attributes.Add("onclick", "if(putDn(document.all." & Me.LBSelect.ClientID & ")>0) document.all." & TBSelectFiled.ClientID & ".value=getSeleOptVal(document.all." & Me.LBSelect.ClientID & ",true);")
+            Me.BtnMoveUp.Attributes.Add("onclick", "if(putUp(document.all." & Me.LBSelect.ClientID & ")>0) document.all." & TBSelectFiled.ClientID & ".value=getSeleOptVal(document.all." & Me.LBSelect.ClientID & ",true);")
+            Me.BtnMoveDwn.Attributes.Add("onclick", "if(putDn(document.all." & Me.LBSelect.ClientID & ")>0) document.all." & TBSelectFiled.ClientID & ".value=getSeleOptVal(document.all." & Me.LBSelect.ClientID & ",true);")
             Me.BtnMoveBtn.Attributes.Add("onclick", "if(putDnEnd(document.all." & Me.LBSelect.ClientID & ")>0) document.all." & TBSelectFiled.ClientID & ".value=getSeleOptVal(document.all." & Me.LBSelect.ClientID & ",true);")
 
             Me.BtnMoveAllLeft.Attributes.Add("onclick", "if(moveOpt(document.all." & Me.LBUnSelect.ClientID & ",document.all." & Me.LBSelect.ClientID & ",true)>0) document.all." & TBSelectFiled.ClientID & ".value=getSeleOptVal(document.all." & Me.LBSelect.ClientID & ",true);")

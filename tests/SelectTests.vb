@@ -35,7 +35,7 @@ Public Class SelectTests
     <InlineData(0, True, True)>
     Public Sub ReadFlagDisablesTheButtons(ByVal intFlag As Integer, ByVal blnReorderOff As Boolean, ByVal blnMoveOff As Boolean)
         Dim objForm As WebForm = WebForm.Open("?UCReadFlag=" & intFlag)
-        For Each strButton In {"BtnMoveTop", "BtnMoveDwn", "BtnMoveUp", "BtnMoveBtn"}
+        For Each strButton In {"BtnMoveTop", "BtnMoveUp", "BtnMoveDwn", "BtnMoveBtn"}
             Assert.Equal(blnReorderOff, objForm.Tag("UCSelect1_" & strButton).Contains("disabled"))
         Next
         For Each strButton In {"BtnMoveAllLeft", "BtnMoveLeft", "BtnMoveRight", "BtnMoveAllRight"}
