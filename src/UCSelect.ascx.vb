@@ -135,15 +135,12 @@ Public Class UCSelect
     ''' each request before this runs. It needs a "seaFieldName" column.
     ''' </summary>
     Private Sub Page_PreRender(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.PreRender
-        Dim LstData As ListBox
-        LstData = Me.LBUnSelect
-        With LstData
+        With Me.LBUnSelect
             .DataSource = objUnSelectedDT
             .DataTextField = "seaFieldName"
             .DataValueField = "seaFieldName"
             .DataBind()
         End With
-        LstData = Nothing
 
         Call Me.SetSelectData()
 
