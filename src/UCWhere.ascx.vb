@@ -143,7 +143,7 @@ Public Class UCWhere
         Dim objDDL As DropDownList
         Dim objTB As TextBox
         Try
-            If Val(intDefYear) = 0 Then
+            If intDefYear = 0 Then
                 intDefYear = Session("Default_Year")
             End If
         Catch ex As Exception
@@ -164,7 +164,7 @@ Public Class UCWhere
                 TBEDate.Text = DB.Base.BIZ.BaseBiz.WDateToCDate(CStr(intDefYear + 1911) & "/12/31")
             Else
                 TBBDate.Text = DB.Base.BIZ.BaseBiz.WDateToCDate(CStr(Me.intDefYear + 1911) & "/01/01")
-                TBEDate.Text = DB.Base.BIZ.BaseBiz.WDateToCDate(CStr(Me.intDefYear + 1911) & "/" & Format(Val(Today.Month), "0#") & "/" & Format(Val(Date.DaysInMonth(Me.intDefYear + 1911, Today.Month)), "0#"))
+                TBEDate.Text = DB.Base.BIZ.BaseBiz.WDateToCDate(CStr(Me.intDefYear + 1911) & "/" & Format(Today.Month, "0#") & "/" & Format(Date.DaysInMonth(Me.intDefYear + 1911, Today.Month), "0#"))
             End If
 
             objDDL = Me.FindControl("DDLTeamName")

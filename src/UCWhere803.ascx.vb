@@ -131,7 +131,7 @@ Partial Public Class UCWhere803
         Dim tmpDropDownList As System.Web.UI.WebControls.DropDownList
 
         Try
-            If Val(intDefYear) = 0 Then
+            If intDefYear = 0 Then
                 intDefYear = Session("Default_Year")
             End If
         Catch ex As Exception
@@ -154,7 +154,7 @@ Partial Public Class UCWhere803
                 TBEDate.Text = DB.Base.BIZ.BaseBiz.WDateToCDate((intDefYear + 1911) & "/12/31")
             Else
                 TBBDate.Text = DB.Base.BIZ.BaseBiz.WDateToCDate((intDefYear + 1911) & "/01/01")
-                TBEDate.Text = DB.Base.BIZ.BaseBiz.WDateToCDate((intDefYear + 1911) & "/" & Format(Val(Today.Month), "0#") & "/" & Format(Val(DateTime.DaysInMonth(intDefYear + 1911, Today.Month)), "0#"))
+                TBEDate.Text = DB.Base.BIZ.BaseBiz.WDateToCDate((intDefYear + 1911) & "/" & Format(Today.Month, "0#") & "/" & Format(DateTime.DaysInMonth(intDefYear + 1911, Today.Month), "0#"))
             End If
 
             'Loader First DropDownList Date
