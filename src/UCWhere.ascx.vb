@@ -24,7 +24,6 @@ Public Class UCWhere
             Dim objTB As TextBox
             Dim StrSql As String = ""
             Dim strDate As String
-            Dim StrArr() As String
             strDate = ""
             If TBBDate.Text <> "" Then
                 strDate = SqlStr(ToolsFun.WebDateFun.StrToDate(TBBDate.Text, 0) & "")
@@ -87,8 +86,7 @@ Public Class UCWhere
             objDDL = Me.FindControl("DDLPlanNamePN")
             If Not objDDL Is Nothing AndAlso objDDL.SelectedValue <> "" Then
                 If objDDL.SelectedValue.IndexOf(":") > 0 Then
-                    StrArr = New String() {StrSql, " And acvPlanCodePN Like '", SqlStr(objDDL.SelectedValue.Split(":")(1)), "%'" & vbCrLf & " And acvOutlayYear =", CStr(Val(objDDL.SelectedValue.Split(":")(0)))}
-                    StrSql = String.Concat(StrArr)
+                    StrSql = StrSql & " And acvPlanCodePN Like '" & SqlStr(objDDL.SelectedValue.Split(":")(1)) & "%'" & vbCrLf & " And acvOutlayYear =" & Val(objDDL.SelectedValue.Split(":")(0))
                 Else
                     StrSql = StrSql & " And acvPlanCodePN Like '" & SqlStr(objDDL.SelectedValue) & "%'"
                 End If
@@ -96,8 +94,7 @@ Public Class UCWhere
             objDDL = Me.FindControl("DDLOulNamePN")
             If Not objDDL Is Nothing AndAlso objDDL.SelectedValue <> "" Then
                 If objDDL.SelectedValue.IndexOf(":") > 0 Then
-                    StrArr = New String() {StrSql, " And acvOutlayCodePN Like '", SqlStr(objDDL.SelectedValue.Split(":")(1)), "%'" & vbCrLf & " And acvOutlayYear =", CStr(Val(objDDL.SelectedValue.Split(":")(0)))}
-                    StrSql = String.Concat(StrArr)
+                    StrSql = StrSql & " And acvOutlayCodePN Like '" & SqlStr(objDDL.SelectedValue.Split(":")(1)) & "%'" & vbCrLf & " And acvOutlayYear =" & Val(objDDL.SelectedValue.Split(":")(0))
                 Else
                     StrSql = StrSql & " And acvOutlayCodePN Like '" & SqlStr(objDDL.SelectedValue) & "%'"
                 End If
@@ -106,8 +103,7 @@ Public Class UCWhere
             objDDL = Me.FindControl("DDLPlanName")
             If Not objDDL Is Nothing AndAlso objDDL.SelectedValue <> "" Then
                 If objDDL.SelectedValue.IndexOf(":") > 0 Then
-                    StrArr = New String() {StrSql, " And acvPlanCode Like '", SqlStr(objDDL.SelectedValue.Split(":")(1)), "%'" & vbCrLf & " And acvOutlayYear =", CStr(Val(objDDL.SelectedValue.Split(":")(0)))}
-                    StrSql = String.Concat(StrArr)
+                    StrSql = StrSql & " And acvPlanCode Like '" & SqlStr(objDDL.SelectedValue.Split(":")(1)) & "%'" & vbCrLf & " And acvOutlayYear =" & Val(objDDL.SelectedValue.Split(":")(0))
                 Else
                     StrSql = StrSql & " And acvPlanCode Like '" & SqlStr(objDDL.SelectedValue) & "%'"
                 End If
@@ -115,8 +111,7 @@ Public Class UCWhere
             objDDL = Me.FindControl("DDLOulName")
             If Not objDDL Is Nothing AndAlso objDDL.SelectedValue <> "" Then
                 If objDDL.SelectedValue.IndexOf(":") > 0 Then
-                    StrArr = New String() {StrSql, " And acvOutlayCode Like '", SqlStr(objDDL.SelectedValue.Split(":")(1)), "%'" & vbCrLf & " And acvOutlayYear =", CStr(Val(objDDL.SelectedValue.Split(":")(0)))}
-                    StrSql = String.Concat(StrArr)
+                    StrSql = StrSql & " And acvOutlayCode Like '" & SqlStr(objDDL.SelectedValue.Split(":")(1)) & "%'" & vbCrLf & " And acvOutlayYear =" & Val(objDDL.SelectedValue.Split(":")(0))
                 Else
                     StrSql = StrSql & " And acvOutlayCode Like '" & SqlStr(objDDL.SelectedValue) & "%'"
                 End If
@@ -132,8 +127,7 @@ Public Class UCWhere
             End If
             objTB = Me.FindControl("TBAcmMemo")
             If Not objTB Is Nothing AndAlso Trim(objTB.Text) <> "" Then
-                StrArr = New String() {StrSql, " And (acmMemo Like '%", SqlStr(Trim(objTB.Text)), "%' Or acvMemo Like '%", SqlStr(Trim(objTB.Text)), "%') "}
-                StrSql = String.Concat(StrArr)
+                StrSql = StrSql & " And (acmMemo Like '%" & SqlStr(Trim(objTB.Text)) & "%' Or acvMemo Like '%" & SqlStr(Trim(objTB.Text)) & "%') "
             End If
             Return StrSql
         End Get

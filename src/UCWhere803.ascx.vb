@@ -12,7 +12,6 @@ Partial Public Class UCWhere803
         Get
             Dim tempStr As String = ""
             Dim tempDateStr As String = ""
-            Dim tempList1() As String
             Dim TmpTextBox As System.Web.UI.WebControls.TextBox
             Dim tmpDropDownList As System.Web.UI.WebControls.DropDownList
             If TBBDate.Text <> "" Then
@@ -72,9 +71,8 @@ Partial Public Class UCWhere803
             tmpDropDownList = CType(Me.FindControl("DDLPlanNamePN"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
                 If tmpDropDownList.SelectedValue.IndexOf(":") > 0 Then
-                    tempList1 = New String() {tempStr, " And acvPlanCodePN Like '", Replace(tmpDropDownList.SelectedValue.Split(CType(":", Char))(1), "'", "''"), _
-                    "%'" & vbCrLf & " And acvOutlayYear =", CInt(tmpDropDownList.SelectedValue.Split(CType(":", Char))(0)).ToString()}
-                    tempStr = String.Concat(tempList1)
+                    tempStr &= " And acvPlanCodePN Like '" & Replace(tmpDropDownList.SelectedValue.Split(":"c)(1), "'", "''") _
+                    & "%'" & vbCrLf & " And acvOutlayYear =" & CInt(tmpDropDownList.SelectedValue.Split(":"c)(0))
                 Else
                     tempStr &= " And acvPlanCodePN Like '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "%'"
                 End If
@@ -82,9 +80,8 @@ Partial Public Class UCWhere803
             tmpDropDownList = CType(Me.FindControl("DDLOulNamePN"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
                 If tmpDropDownList.SelectedValue.IndexOf(":") > 0 Then
-                    tempList1 = New String() {tempStr, " And acvOutlayCodePN Like '", Replace(tmpDropDownList.SelectedValue.Split(CType(":", Char))(1), "'", "''"), _
-                    "%'" & vbCrLf & " And acvOutlayYear =", CInt(tmpDropDownList.SelectedValue.Split(CType(":", Char))(0)).ToString()}
-                    tempStr = String.Concat(tempList1)
+                    tempStr &= " And acvOutlayCodePN Like '" & Replace(tmpDropDownList.SelectedValue.Split(":"c)(1), "'", "''") _
+                    & "%'" & vbCrLf & " And acvOutlayYear =" & CInt(tmpDropDownList.SelectedValue.Split(":"c)(0))
                 Else
                     tempStr &= " And acvOutlayCodePN Like '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "%'"
                 End If
@@ -92,9 +89,8 @@ Partial Public Class UCWhere803
             tmpDropDownList = CType(Me.FindControl("DDLPlanName"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
                 If tmpDropDownList.SelectedValue.IndexOf(":") > 0 Then
-                    tempList1 = New String() {tempStr, " And acvPlanCode Like '", Replace(tmpDropDownList.SelectedValue.Split(CType(":", Char))(1), "'", "''"), _
-                    "%'" & vbCrLf & " And acvOutlayYear =", CInt(tmpDropDownList.SelectedValue.Split(CType(":", Char))(0)).ToString()}
-                    tempStr = String.Concat(tempList1)
+                    tempStr &= " And acvPlanCode Like '" & Replace(tmpDropDownList.SelectedValue.Split(":"c)(1), "'", "''") _
+                    & "%'" & vbCrLf & " And acvOutlayYear =" & CInt(tmpDropDownList.SelectedValue.Split(":"c)(0))
                 Else
                     tempStr &= " And acvPlanCode Like '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "%'"
                 End If
@@ -102,9 +98,8 @@ Partial Public Class UCWhere803
             tmpDropDownList = CType(Me.FindControl("DDLOulName"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
                 If tmpDropDownList.SelectedValue.IndexOf(":") > 0 Then
-                    tempList1 = New String() {tempStr, " And acvOutlayCode Like '", Replace(tmpDropDownList.SelectedValue.Split(CType(":", Char))(1), "'", "''"), _
-                    "%'" & vbCrLf & " And acvOutlayYear =", CInt(tmpDropDownList.SelectedValue.Split(CType(":", Char))(0)).ToString()}
-                    tempStr = String.Concat(tempList1)
+                    tempStr &= " And acvOutlayCode Like '" & Replace(tmpDropDownList.SelectedValue.Split(":"c)(1), "'", "''") _
+                    & "%'" & vbCrLf & " And acvOutlayYear =" & CInt(tmpDropDownList.SelectedValue.Split(":"c)(0))
                 Else
                     tempStr &= " And acvOutlayCode Like '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "%'"
                 End If
@@ -119,8 +114,7 @@ Partial Public Class UCWhere803
             End If
             TmpTextBox = CType(Me.FindControl("TBAcmMemo"), System.Web.UI.WebControls.TextBox)
             If Not TmpTextBox Is Nothing AndAlso (Trim(TmpTextBox.Text) <> "") Then
-                tempList1 = New String() {tempStr, " And (acmMemo Like '%", Replace(Trim(TmpTextBox.Text), "'", "''"), "%' Or acvMemo Like '%", Replace(Trim(TmpTextBox.Text), "'", "''"), "%') "}
-                tempStr = String.Concat(tempList1)
+                tempStr &= " And (acmMemo Like '%" & Replace(Trim(TmpTextBox.Text), "'", "''") & "%' Or acvMemo Like '%" & Replace(Trim(TmpTextBox.Text), "'", "''") & "%') "
             End If
             Return tempStr
         End Get
