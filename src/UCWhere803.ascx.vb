@@ -10,113 +10,113 @@ Partial Public Class UCWhere803
 
     Public ReadOnly Property GetAllWhereSql() As String             'Create Condition SQL
         Get
-            Dim tempStr As String = ""
-            Dim tempDateStr As String = ""
+            Dim strSql As String = ""
+            Dim strDate As String = ""
             Dim TmpTextBox As System.Web.UI.WebControls.TextBox
             Dim tmpDropDownList As System.Web.UI.WebControls.DropDownList
             If TBBDate.Text <> "" Then
-                tempDateStr = ToolsFun.WebDateFun.StrToDate(TBBDate.Text, 0) & ""
+                strDate = ToolsFun.WebDateFun.StrToDate(TBBDate.Text, 0) & ""
             End If
-            If tempDateStr <> "" Then
+            If strDate <> "" Then
                 If strCtrlDefModFlag = "2" Then
-                    tempStr &= " And acmPassDate >='" & tempDateStr & "'"
+                    strSql &= " And acmPassDate >='" & strDate & "'"
                 ElseIf strCtrlDefModFlag = "5" Then
-                    tempStr &= " And acmUnitPassDate >='" & tempDateStr & "'"
+                    strSql &= " And acmUnitPassDate >='" & strDate & "'"
                 Else
-                    tempStr &= " And acmMarkDate >='" & tempDateStr & "'"
+                    strSql &= " And acmMarkDate >='" & strDate & "'"
                 End If
             End If
-            tempDateStr = ""
+            strDate = ""
             If TBEDate.Text <> "" Then
-                tempDateStr = ToolsFun.WebDateFun.StrToDate(TBEDate.Text, 0) & ""
+                strDate = ToolsFun.WebDateFun.StrToDate(TBEDate.Text, 0) & ""
             End If
-            If tempDateStr <> "" Then
+            If strDate <> "" Then
                 If strCtrlDefModFlag = "2" Then
-                    tempStr &= " And acmPassDate <='" & tempDateStr & "'"
+                    strSql &= " And acmPassDate <='" & strDate & "'"
                 ElseIf strCtrlDefModFlag = "5" Then
-                    tempStr &= " And acmUnitPassDate <='" & tempDateStr & "'"
+                    strSql &= " And acmUnitPassDate <='" & strDate & "'"
                 Else
-                    tempStr &= " And acmMarkDate <='" & tempDateStr & "'"
+                    strSql &= " And acmMarkDate <='" & strDate & "'"
                 End If
             End If
             tmpDropDownList = CType(Me.FindControl("DDLTeamName"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
-                tempStr &= " And acmTeaCode ='" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
+                strSql &= " And acmTeaCode ='" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
             End If
             tmpDropDownList = CType(Me.FindControl("DDLAccKind"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
-                tempStr &= " And acvAccKind ='" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
+                strSql &= " And acvAccKind ='" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
             End If
             tmpDropDownList = CType(Me.FindControl("DDLBgtSourName"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
-                tempStr &= " And acvBgtSourceCode ='" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
+                strSql &= " And acvBgtSourceCode ='" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
             End If
             tmpDropDownList = CType(Me.FindControl("DDLBgtDepName"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
-                tempStr &= " And IsNull(IsNull(acvBgtDepCode, acmBgtUnitNo), acmWorkUnitNo) ='" _
+                strSql &= " And IsNull(IsNull(acvBgtDepCode, acmBgtUnitNo), acmWorkUnitNo) ='" _
                 & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
             End If
             tmpDropDownList = CType(Me.FindControl("DDLWorkDepName"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
-                tempStr &= " And acmWorkUnitNo ='" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
+                strSql &= " And acmWorkUnitNo ='" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
             End If
             TmpTextBox = CType(Me.FindControl("TBAcmWorkUserName"), System.Web.UI.WebControls.TextBox)
             If Not TmpTextBox Is Nothing AndAlso (Trim(TmpTextBox.Text) <> "") Then
-                tempStr &= " And acmWorkUserNo ='" & Replace(Trim(TmpTextBox.Text), "'", "''") & "'"
+                strSql &= " And acmWorkUserNo ='" & Replace(Trim(TmpTextBox.Text), "'", "''") & "'"
             End If
             TmpTextBox = CType(Me.FindControl("TBAcmWordNum"), System.Web.UI.WebControls.TextBox)
             If Not TmpTextBox Is Nothing AndAlso (Trim(TmpTextBox.Text) <> "") Then
-                tempStr &= " And acmWordNum ='" & Replace(Trim(TmpTextBox.Text), "'", "''") & "'"
+                strSql &= " And acmWordNum ='" & Replace(Trim(TmpTextBox.Text), "'", "''") & "'"
             End If
             tmpDropDownList = CType(Me.FindControl("DDLPlanNamePN"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
                 If tmpDropDownList.SelectedValue.IndexOf(":") > 0 Then
-                    tempStr &= " And acvPlanCodePN Like '" & Replace(tmpDropDownList.SelectedValue.Split(":"c)(1), "'", "''") _
+                    strSql &= " And acvPlanCodePN Like '" & Replace(tmpDropDownList.SelectedValue.Split(":"c)(1), "'", "''") _
                     & "%'" & vbCrLf & " And acvOutlayYear =" & CInt(tmpDropDownList.SelectedValue.Split(":"c)(0))
                 Else
-                    tempStr &= " And acvPlanCodePN Like '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "%'"
+                    strSql &= " And acvPlanCodePN Like '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "%'"
                 End If
             End If
             tmpDropDownList = CType(Me.FindControl("DDLOulNamePN"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
                 If tmpDropDownList.SelectedValue.IndexOf(":") > 0 Then
-                    tempStr &= " And acvOutlayCodePN Like '" & Replace(tmpDropDownList.SelectedValue.Split(":"c)(1), "'", "''") _
+                    strSql &= " And acvOutlayCodePN Like '" & Replace(tmpDropDownList.SelectedValue.Split(":"c)(1), "'", "''") _
                     & "%'" & vbCrLf & " And acvOutlayYear =" & CInt(tmpDropDownList.SelectedValue.Split(":"c)(0))
                 Else
-                    tempStr &= " And acvOutlayCodePN Like '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "%'"
+                    strSql &= " And acvOutlayCodePN Like '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "%'"
                 End If
             End If
             tmpDropDownList = CType(Me.FindControl("DDLPlanName"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
                 If tmpDropDownList.SelectedValue.IndexOf(":") > 0 Then
-                    tempStr &= " And acvPlanCode Like '" & Replace(tmpDropDownList.SelectedValue.Split(":"c)(1), "'", "''") _
+                    strSql &= " And acvPlanCode Like '" & Replace(tmpDropDownList.SelectedValue.Split(":"c)(1), "'", "''") _
                     & "%'" & vbCrLf & " And acvOutlayYear =" & CInt(tmpDropDownList.SelectedValue.Split(":"c)(0))
                 Else
-                    tempStr &= " And acvPlanCode Like '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "%'"
+                    strSql &= " And acvPlanCode Like '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "%'"
                 End If
             End If
             tmpDropDownList = CType(Me.FindControl("DDLOulName"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
                 If tmpDropDownList.SelectedValue.IndexOf(":") > 0 Then
-                    tempStr &= " And acvOutlayCode Like '" & Replace(tmpDropDownList.SelectedValue.Split(":"c)(1), "'", "''") _
+                    strSql &= " And acvOutlayCode Like '" & Replace(tmpDropDownList.SelectedValue.Split(":"c)(1), "'", "''") _
                     & "%'" & vbCrLf & " And acvOutlayYear =" & CInt(tmpDropDownList.SelectedValue.Split(":"c)(0))
                 Else
-                    tempStr &= " And acvOutlayCode Like '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "%'"
+                    strSql &= " And acvOutlayCode Like '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "%'"
                 End If
             End If
             tmpDropDownList = CType(Me.FindControl("DDLAcmPassFlag"), System.Web.UI.WebControls.DropDownList)
             If Not tmpDropDownList Is Nothing AndAlso tmpDropDownList.SelectedValue <> "" Then
                 If strCtrlDefModFlag = "2" Then
-                    tempStr &= " And IsNull(acmPassFlag,'0') = '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
+                    strSql &= " And IsNull(acmPassFlag,'0') = '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
                 Else
-                    tempStr &= " And IsNull(acmUnitPassFlag,'0') = '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
+                    strSql &= " And IsNull(acmUnitPassFlag,'0') = '" & Replace(tmpDropDownList.SelectedValue, "'", "''") & "'"
                 End If
             End If
             TmpTextBox = CType(Me.FindControl("TBAcmMemo"), System.Web.UI.WebControls.TextBox)
             If Not TmpTextBox Is Nothing AndAlso (Trim(TmpTextBox.Text) <> "") Then
-                tempStr &= " And (acmMemo Like '%" & Replace(Trim(TmpTextBox.Text), "'", "''") & "%' Or acvMemo Like '%" & Replace(Trim(TmpTextBox.Text), "'", "''") & "%') "
+                strSql &= " And (acmMemo Like '%" & Replace(Trim(TmpTextBox.Text), "'", "''") & "%' Or acvMemo Like '%" & Replace(Trim(TmpTextBox.Text), "'", "''") & "%') "
             End If
-            Return tempStr
+            Return strSql
         End Get
     End Property
 
@@ -200,42 +200,42 @@ Partial Public Class UCWhere803
 
     Private Sub LoadPlanData()
         Dim tmpDropDownList As System.Web.UI.WebControls.DropDownList
-        Dim tmpStr As String = ""
+        Dim strBgtDepCode As String = ""
 
         tmpDropDownList = CType(Me.FindControl("DDLBgtDepName"), System.Web.UI.WebControls.DropDownList)
         If Not tmpDropDownList Is Nothing Then
-            tmpStr = tmpDropDownList.SelectedValue
+            strBgtDepCode = tmpDropDownList.SelectedValue
         End If
 
         tmpDropDownList = CType(Me.FindControl("DDLPlanName"), System.Web.UI.WebControls.DropDownList)
         If Not tmpDropDownList Is Nothing Then
-            Dim dtTemp As DataTable = DB.LSBAct.DAT.BaseCodeDT.GetDepPlanDT(Nothing, intDefYear, tmpStr, Nothing, strStopDate, 1, ":", False, 2, Nothing, Nothing, False, False)
+            Dim dtTemp As DataTable = DB.LSBAct.DAT.BaseCodeDT.GetDepPlanDT(Nothing, intDefYear, strBgtDepCode, Nothing, strStopDate, 1, ":", False, 2, Nothing, Nothing, False, False)
             ToolsFun.WebDDListFun.SetItems(tmpDropDownList, dtTemp, "......", Nothing, False, True)
         End If
     End Sub
 
     Private Sub LoadOulData()
         Dim tmpDropDownList As System.Web.UI.WebControls.DropDownList
-        Dim tmpStr As String = ""
-        Dim tmpPlanStr As String = ""
-        Dim tmpCodeVer As String = "0"
+        Dim strBgtDepCode As String = ""
+        Dim strPlanCode As String = ""
+        Dim strCodeVer As String = "0"
 
         tmpDropDownList = CType(Me.FindControl("DDLBgtDepName"), System.Web.UI.WebControls.DropDownList)
         If Not tmpDropDownList Is Nothing Then
-            tmpStr = tmpDropDownList.SelectedValue
+            strBgtDepCode = tmpDropDownList.SelectedValue
         End If
         tmpDropDownList = CType(Me.FindControl("DDLPlanName"), System.Web.UI.WebControls.DropDownList)
         If Not tmpDropDownList Is Nothing Then
-            tmpPlanStr = tmpDropDownList.SelectedValue
+            strPlanCode = tmpDropDownList.SelectedValue
         End If
-        If tmpPlanStr.IndexOf(":") > 0 Then
-            tmpCodeVer = tmpPlanStr.Split(":"c)(0)
-            tmpPlanStr = tmpPlanStr.Split(":"c)(1)
+        If strPlanCode.IndexOf(":") > 0 Then
+            strCodeVer = strPlanCode.Split(":"c)(0)
+            strPlanCode = strPlanCode.Split(":"c)(1)
         End If
 
         tmpDropDownList = CType(Me.FindControl("DDLOulName"), System.Web.UI.WebControls.DropDownList)
         If Not tmpDropDownList Is Nothing Then
-            Dim TempDataTable As DataTable = DB.LSBAct.DAT.BaseCodeDT.GetDepPlanOutlayDT(" DISTINCT  LTRIM(STR(A.codCodeVer))+':'+A.oulOutlayCode as Code, A.oulOutlayCode+ '   '+ A.oulOutlayName as Name ", CInt(tmpCodeVer), tmpStr, tmpPlanStr, Nothing, Nothing, Nothing, ":", True, Nothing, Nothing, Nothing)
+            Dim TempDataTable As DataTable = DB.LSBAct.DAT.BaseCodeDT.GetDepPlanOutlayDT(" DISTINCT  LTRIM(STR(A.codCodeVer))+':'+A.oulOutlayCode as Code, A.oulOutlayCode+ '   '+ A.oulOutlayName as Name ", CInt(strCodeVer), strBgtDepCode, strPlanCode, Nothing, Nothing, Nothing, ":", True, Nothing, Nothing, Nothing)
             ToolsFun.WebDDListFun.SetItems(tmpDropDownList, TempDataTable, "......", Nothing, False, False)
         End If
     End Sub
@@ -246,41 +246,41 @@ Partial Public Class UCWhere803
 
     Private Sub LoadPlanPNData()
         Dim tmpDropDownList As System.Web.UI.WebControls.DropDownList
-        Dim tmpStr As String = ""
+        Dim strBgtDepCode As String = ""
 
         tmpDropDownList = CType(Me.FindControl("DDLBgtDepName"), System.Web.UI.WebControls.DropDownList)
         If Not tmpDropDownList Is Nothing Then
-            tmpStr = tmpDropDownList.SelectedValue
+            strBgtDepCode = tmpDropDownList.SelectedValue
         End If
 
         tmpDropDownList = CType(Me.FindControl("DDLPlanNamePN"), System.Web.UI.WebControls.DropDownList)
         If Not tmpDropDownList Is Nothing Then
-            Dim TempDataTable As DataTable = DB.PlanCode.DAT.codPlanCodeDT.GetDepPlanDT(intDefYear, tmpStr, Nothing, strStopDate, 1, ":", False, 2, Nothing, Nothing, Nothing, False, False, False, "codPlanCodePN", "PN", "")
+            Dim TempDataTable As DataTable = DB.PlanCode.DAT.codPlanCodeDT.GetDepPlanDT(intDefYear, strBgtDepCode, Nothing, strStopDate, 1, ":", False, 2, Nothing, Nothing, Nothing, False, False, False, "codPlanCodePN", "PN", "")
             ToolsFun.WebDDListFun.SetItems(tmpDropDownList, TempDataTable, "......", Nothing, False, True)
         End If
     End Sub
 
     Private Sub LoadOulPNData()
         Dim tmpDropDownList As System.Web.UI.WebControls.DropDownList
-        Dim tmpStr As String = ""
-        Dim tmpPlanStr As String = ""
-        Dim tmpCodeVer As String = "0"
+        Dim strBgtDepCode As String = ""
+        Dim strPlanCode As String = ""
+        Dim strCodeVer As String = "0"
 
         tmpDropDownList = CType(Me.FindControl("DDLBgtDepName"), System.Web.UI.WebControls.DropDownList)
         If Not tmpDropDownList Is Nothing Then
-            tmpStr = tmpDropDownList.SelectedValue
+            strBgtDepCode = tmpDropDownList.SelectedValue
         End If
         tmpDropDownList = CType(Me.FindControl("DDLPlanNamePN"), System.Web.UI.WebControls.DropDownList)
         If Not tmpDropDownList Is Nothing Then
-            tmpPlanStr = tmpDropDownList.SelectedValue
+            strPlanCode = tmpDropDownList.SelectedValue
         End If
-        If tmpPlanStr.IndexOf(":") > 0 Then
-            tmpCodeVer = tmpPlanStr.Split(":"c)(0)
-            tmpPlanStr = tmpPlanStr.Split(":"c)(1)
+        If strPlanCode.IndexOf(":") > 0 Then
+            strCodeVer = strPlanCode.Split(":"c)(0)
+            strPlanCode = strPlanCode.Split(":"c)(1)
         End If
         tmpDropDownList = CType(Me.FindControl("DDLOulNamePN"), System.Web.UI.WebControls.DropDownList)
         If Not tmpDropDownList Is Nothing Then
-            Dim TempDataTable As DataTable = DB.PlanCode.DAT.codOutlayCode.GetDepPlanOutlayDT(CInt(tmpCodeVer), tmpStr, tmpPlanStr, Nothing, Nothing, Nothing, ":", True, Nothing, " DISTINCT  LTRIM(STR(A.codCodeVer))+':'+A.oulOutlayCode as Code, A.oulOutlayCode+ '   '+ A.oulOutlayName as Name ", Nothing, Nothing, "codOutlayCodePN", "PN", False)
+            Dim TempDataTable As DataTable = DB.PlanCode.DAT.codOutlayCode.GetDepPlanOutlayDT(CInt(strCodeVer), strBgtDepCode, strPlanCode, Nothing, Nothing, Nothing, ":", True, Nothing, " DISTINCT  LTRIM(STR(A.codCodeVer))+':'+A.oulOutlayCode as Code, A.oulOutlayCode+ '   '+ A.oulOutlayName as Name ", Nothing, Nothing, "codOutlayCodePN", "PN", False)
             ToolsFun.WebDDListFun.SetItems(tmpDropDownList, TempDataTable, "......", Nothing, False, False)
         End If
     End Sub
