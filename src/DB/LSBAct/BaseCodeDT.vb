@@ -15,8 +15,8 @@ Namespace Global.DB.LSBAct.DAT
         ''' <summary>
         ''' 用途別，見 codOutlayCode.GetDepPlanOutlayDT
         ''' </summary>
-        Public Shared Function GetDepPlanOutlayDT(ByVal strSelect As String, ByVal intCodeVer As Integer, ByVal strDepCode As String, ByVal strPlanCode As String, ByVal objArg5 As Object, ByVal objArg6 As Object, ByVal objArg7 As Object, ByVal strArg8 As String, ByVal blnArg9 As Boolean, ByVal objArg10 As Object, ByVal objArg11 As Object, ByVal objArg12 As Object) As DataTable
-            Return codOutlayCode.GetDepPlanOutlayDT(intCodeVer, strDepCode, strPlanCode, Nothing, Nothing, Nothing, strArg8, blnArg9, Nothing, strSelect, Nothing, Nothing, "codOutlayCode", "", False)
+        Public Shared Function GetDepPlanOutlayDT(ByVal strSelect As String, ByVal intCodeVer As Integer, ByVal strDepCode As String, ByVal strPlanCode As String, ByVal objArg5 As Object, ByVal objArg6 As Object, ByVal objArg7 As Object, ByVal strSplit As String, ByVal blnArg9 As Boolean, ByVal objArg10 As Object, ByVal objArg11 As Object, ByVal objArg12 As Object) As DataTable
+            Return codOutlayCode.GetDepPlanOutlayDT(intCodeVer, strDepCode, strPlanCode, Nothing, Nothing, Nothing, strSplit, blnArg9, Nothing, strSelect, Nothing, Nothing, "codOutlayCode", "", False)
         End Function
     End Class
 End Namespace
